@@ -1,0 +1,186 @@
+Imports System.IO
+Imports System.Text
+Public Class Form1
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+    End Sub
+
+    Shared Sub Main()
+        Application.Run(New Form1)
+    End Sub 'Main
+
+    Sub gnrl()
+        Dim OpenFileDialog As New OpenFileDialog
+        OpenFileDialog.Filter = "Текстовые файлы (*.txt)|*.txt"
+        OpenFileDialog.FilterIndex = 1
+        Dim pthfl As String
+        If OpenFileDialog.ShowDialog = DialogResult.OK Then
+            pthfl = OpenFileDialog.FileName
+            Call agnt(pthfl)
+            MsgBox("Готово!")
+        End If
+    End Sub 'gnrl
+
+    Sub agnt(ByVal pthfl As String)
+        Dim j As Long
+        Dim newstr As Boolean
+        Dim infl As System.IO.FileInfo
+        Dim strlng As Long
+        Dim lngpth, trgfl As String
+        Dim tr As Short
+        Dim dirpath As String = Path.GetDirectoryName(pthfl)
+        trgfl = Path.GetFileNameWithoutExtension(pthfl)
+        lngpth = dirpath & "\" & trgfl & "_original.txt"
+        Dim st_1, st0 As String
+        Dim srcfl As StreamReader
+        Dim trgt As StreamWriter
+        'Переименование файла
+        Try
+            ' The source is renamed first so the result can take its path. If a backup already
+            ' exists, Move throws, and the old backup is deleted before retrying.
+            System.IO.File.Move(pthfl, lngpth)
+        Catch ex As Exception
+            System.IO.File.Delete(lngpth)
+            System.IO.File.Move(pthfl, lngpth)
+        End Try
+        Dim e As Exception
+        'Открытие потока на чтение с кодировкой исходного файла
+        Select Case ComboBoxCod.Text
+            Case "ASCII"
+                srcfl = New StreamReader(lngpth, Encoding.ASCII)
+            Case "BigEndianUnicode"
+                srcfl = New StreamReader(lngpth, Encoding.BigEndianUnicode)
+            Case "Default"
+                srcfl = New StreamReader(lngpth, Encoding.Default)
+            Case "Unicode"
+                srcfl = New StreamReader(lngpth, Encoding.Unicode)
+            Case "UTF7"
+                srcfl = New StreamReader(lngpth, Encoding.UTF7)
+            Case "UTF8"
+                srcfl = New StreamReader(lngpth, Encoding.UTF8)
+            Case "DOS"
+                srcfl = New StreamReader(lngpth, Encoding.GetEncoding(866))
+            Case "Win-1251"
+                srcfl = New StreamReader(lngpth, Encoding.GetEncoding(1251))
+            Case "Win-1252"
+                srcfl = New StreamReader(lngpth, Encoding.GetEncoding(1252))
+            Case Else
+                srcfl = New StreamReader(lngpth, Encoding.Default)
+                MsgBox("input def")
+        End Select
+        'Открытие потока на запись с кодировкой результирующего файла
+        Select Case ComboBoxCodOut.Text
+            Case "DOS"
+                trgt = New StreamWriter(pthfl, False, Encoding.GetEncoding(866))
+            Case "Win-1251"
+                trgt = New StreamWriter(pthfl, False, Encoding.GetEncoding(1251))
+            Case "Win-1252"
+                trgt = New StreamWriter(pthfl, False, Encoding.GetEncoding(1252))
+            Case Else
+                trgt = New StreamWriter(pthfl, False, Encoding.Default)
+        End Select
+        'Получение длинны исходного файла
+        infl = New FileInfo(lngpth)
+        strlng = infl.Length
+        ' The byte length bounds the line count, since each line takes at least one byte. Past the
+        ' end, ReadLine returns Nothing, and those reads only raise tr.
+        For j = 1 To strlng
+            'чтение строки - элемента
+            st_1 = srcfl.ReadLine
+            'Определение разрыва строки
+            newstr = crlf(st0, st_1)
+            'Запись разрыва строки
+            If newstr Then
+                trgt.Write(vbCrLf)
+            End If
+            Try
+                ' On the first pass st0 is Nothing and EndsWith throws. The empty Catch means no
+                ' joining space is written then.
+                If Not (st0.EndsWith(" ")) And Not newstr And Not (Mid(st_1, 1, 1) = " ") Then
+                    trgt.Write(" ")
+                End If
+            Catch
+            End Try
+            ' Consecutive empty lines are counted instead of written, and any written line resets
+            ' the count.
+            If (st_1 = Nothing) And (st0 = Nothing) Then
+                tr = tr + 1
+            Else
+                'Запись строки в файл с обработкой исключений
+                Try
+                    trgt.Write(st_1)
+                Catch e
+                    MsgBox("Запись в файл не удалась. Возможно обноружена сурогатная пара. Попробуйте изменить кодировку.", MsgBoxStyle.Critical, "Ошибка")
+                    ' Setting j to the bound ends the loop after this pass.
+                    j = strlng
+                End Try
+                tr = 0
+            End If
+            st0 = st_1
+            'Проверка чувствительности определения конца файла
+            If tr > 16 + (TrackBarLim.Value * (strlng - 16)) / 50 Then
+                j = strlng
+            End If
+        Next 'j
+        'Закрытие исходного и результирующего файлов
+        Try
+            ' Close flushes buffered output, so an encoding failure can surface here.
+            srcfl.Close()
+            trgt.Close()
+        Catch e
+            MsgBox("Неудалось закрыть поток. Возможно обноружена сурогатная пара. Попробуйте изменить кодировку.", MsgBoxStyle.Critical, "Ошибка")
+        End Try
+    End Sub 'agnt
+
+    Function crlf(ByVal smb_1, ByVal smb0)
+        crlf = False
+        ' crlf gets the previous line as smb_1 and the current line as smb0. A break goes in when
+        ' the current line is empty or either line is shorter than the column width.
+        If smb0 = "" Or Len(smb_1) < NUDColumn.Value Or Len(smb0) < NUDColumn.Value Then
+            crlf = True
+        End If
+        If CheckBoxNumCol.Checked Then
+            ' A line starting with a digit 1 through 9, on either side, forces a break.
+            If Mid$(smb0, 1, 1) = "1" Or Mid$(smb0, 1, 1) = "2" Or Mid$(smb0, 1, 1) = "3" Or Mid$(smb0, 1, 1) = "4" Or Mid$(smb0, 1, 1) = "5" Or Mid$(smb0, 1, 1) = "6" Or Mid$(smb0, 1, 1) = "7" Or Mid$(smb0, 1, 1) = "8" Or Mid$(smb0, 1, 1) = "9" Or Mid$(smb_1, 1, 1) = "1" Or Mid$(smb_1, 1, 1) = "2" Or Mid$(smb_1, 1, 1) = "3" Or Mid$(smb_1, 1, 1) = "4" Or Mid$(smb_1, 1, 1) = "5" Or Mid$(smb_1, 1, 1) = "6" Or Mid$(smb_1, 1, 1) = "7" Or Mid$(smb_1, 1, 1) = "8" Or Mid$(smb_1, 1, 1) = "9" Then
+                crlf = True
+            End If
+        End If
+        ' An indented current line starts a new paragraph.
+        If CheckBoxAbz.Checked And Mid$(smb0, 1, 1) = " " Then
+            crlf = True
+        End If
+        ' Two empty lines in a row give no break, so a run of blank lines adds no CRLFs.
+        If smb0 = Nothing And smb_1 = Nothing Then
+            crlf = False
+        End If
+    End Function 'crlf
+
+#Region "Обработка событий формы"
+    Private Sub ButtonDefault_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDefault.Click
+        CheckBoxAbz.Checked = True
+        CheckBoxNumCol.Checked = True
+        TrackBarLim.Value = 0
+        NUDColumn.Value = 60
+        ComboBoxCod.Text = "Default"
+        ComboBoxCodOut.Text = "Default"
+    End Sub
+
+    Private Sub Open_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Open.Click
+        Call gnrl()
+    End Sub
+
+    Private Sub Ext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Ext.Click
+        Me.Close()
+    End Sub
+
+    Private Sub About_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles About.Click
+        MsgBox("by Alex Smith 2005", MsgBoxStyle.Information, "NormaT for CE 1.0 beta")
+    End Sub
+#End Region
+
+End Class
