@@ -32,7 +32,7 @@ Public Class Form1
         Dim infl As System.IO.FileInfo
         Dim strlng As Long
         Dim lngpth, trgfl As String
-        Dim tr As Short
+        Dim tr As Long
         Dim dirpath As String = Path.GetDirectoryName(pthfl)
         trgfl = Path.GetFileNameWithoutExtension(pthfl)
         lngpth = dirpath & "\" & trgfl & "_original.txt"
@@ -42,98 +42,101 @@ Public Class Form1
         'Переименование файла
         Try
             ' The source is renamed first so the result can take its path. If a backup already
-            ' exists, Move throws, and the old backup is deleted before retrying.
+            ' exists, Move throws, and the source replaces the old backup; the old backup stays if
+            ' the source cannot be moved.
             System.IO.File.Move(pthfl, lngpth)
         Catch ex As Exception
-            System.IO.File.Delete(lngpth)
-            System.IO.File.Move(pthfl, lngpth)
+            System.IO.File.Replace(pthfl, lngpth, Nothing)
         End Try
         Dim e As Exception
-        'Открытие потока на чтение с кодировкой исходного файла
-        Select Case ComboBoxCod.Text
-            Case "ASCII"
-                srcfl = New StreamReader(lngpth, Encoding.ASCII)
-            Case "BigEndianUnicode"
-                srcfl = New StreamReader(lngpth, Encoding.BigEndianUnicode)
-            Case "Default"
-                srcfl = New StreamReader(lngpth, Encoding.Default)
-            Case "Unicode"
-                srcfl = New StreamReader(lngpth, Encoding.Unicode)
-            Case "UTF7"
-                srcfl = New StreamReader(lngpth, Encoding.UTF7)
-            Case "UTF8"
-                srcfl = New StreamReader(lngpth, Encoding.UTF8)
-            Case "DOS"
-                srcfl = New StreamReader(lngpth, Encoding.GetEncoding(866))
-            Case "Win-1251"
-                srcfl = New StreamReader(lngpth, Encoding.GetEncoding(1251))
-            Case "Win-1252"
-                srcfl = New StreamReader(lngpth, Encoding.GetEncoding(1252))
-            Case Else
-                srcfl = New StreamReader(lngpth, Encoding.Default)
-                MsgBox("input def")
-        End Select
-        'Открытие потока на запись с кодировкой результирующего файла
-        Select Case ComboBoxCodOut.Text
-            Case "DOS"
-                trgt = New StreamWriter(pthfl, False, Encoding.GetEncoding(866))
-            Case "Win-1251"
-                trgt = New StreamWriter(pthfl, False, Encoding.GetEncoding(1251))
-            Case "Win-1252"
-                trgt = New StreamWriter(pthfl, False, Encoding.GetEncoding(1252))
-            Case Else
-                trgt = New StreamWriter(pthfl, False, Encoding.Default)
-        End Select
-        'Получение длинны исходного файла
-        infl = New FileInfo(lngpth)
-        strlng = infl.Length
-        ' The byte length bounds the line count, since each line takes at least one byte. Past the
-        ' end, ReadLine returns Nothing, and those reads only raise tr.
-        For j = 1 To strlng
-            'чтение строки - элемента
-            st_1 = srcfl.ReadLine
-            'Определение разрыва строки
-            newstr = crlf(st0, st_1)
-            'Запись разрыва строки
-            If newstr Then
-                trgt.Write(vbCrLf)
-            End If
-            Try
-                ' On the first pass st0 is Nothing and EndsWith throws. The empty Catch means no
-                ' joining space is written then.
-                If Not (st0.EndsWith(" ")) And Not newstr And Not (Mid(st_1, 1, 1) = " ") Then
-                    trgt.Write(" ")
-                End If
-            Catch
-            End Try
-            ' Consecutive empty lines are counted instead of written, and any written line resets
-            ' the count.
-            If (st_1 = Nothing) And (st0 = Nothing) Then
-                tr = tr + 1
-            Else
-                'Запись строки в файл с обработкой исключений
-                Try
-                    trgt.Write(st_1)
-                Catch e
-                    MsgBox("Запись в файл не удалась. Возможно обноружена сурогатная пара. Попробуйте изменить кодировку.", MsgBoxStyle.Critical, "Ошибка")
-                    ' Setting j to the bound ends the loop after this pass.
-                    j = strlng
-                End Try
-                tr = 0
-            End If
-            st0 = st_1
-            'Проверка чувствительности определения конца файла
-            If tr > 16 + (TrackBarLim.Value * (strlng - 16)) / 50 Then
-                j = strlng
-            End If
-        Next 'j
-        'Закрытие исходного и результирующего файлов
         Try
-            ' Close flushes buffered output, so an encoding failure can surface here.
-            srcfl.Close()
-            trgt.Close()
-        Catch e
-            MsgBox("Неудалось закрыть поток. Возможно обноружена сурогатная пара. Попробуйте изменить кодировку.", MsgBoxStyle.Critical, "Ошибка")
+            'Открытие потока на чтение с кодировкой исходного файла
+            Select Case ComboBoxCod.Text
+                Case "ASCII"
+                    srcfl = New StreamReader(lngpth, Encoding.ASCII)
+                Case "BigEndianUnicode"
+                    srcfl = New StreamReader(lngpth, Encoding.BigEndianUnicode)
+                Case "Default"
+                    srcfl = New StreamReader(lngpth, Encoding.Default)
+                Case "Unicode"
+                    srcfl = New StreamReader(lngpth, Encoding.Unicode)
+                Case "UTF7"
+                    srcfl = New StreamReader(lngpth, Encoding.UTF7)
+                Case "UTF8"
+                    srcfl = New StreamReader(lngpth, Encoding.UTF8)
+                Case "DOS"
+                    srcfl = New StreamReader(lngpth, Encoding.GetEncoding(866))
+                Case "Win-1251"
+                    srcfl = New StreamReader(lngpth, Encoding.GetEncoding(1251))
+                Case "Win-1252"
+                    srcfl = New StreamReader(lngpth, Encoding.GetEncoding(1252))
+                Case Else
+                    srcfl = New StreamReader(lngpth, Encoding.Default)
+                    MsgBox("input def")
+            End Select
+            'Открытие потока на запись с кодировкой результирующего файла
+            Select Case ComboBoxCodOut.Text
+                Case "DOS"
+                    trgt = New StreamWriter(pthfl, False, Encoding.GetEncoding(866))
+                Case "Win-1251"
+                    trgt = New StreamWriter(pthfl, False, Encoding.GetEncoding(1251))
+                Case "Win-1252"
+                    trgt = New StreamWriter(pthfl, False, Encoding.GetEncoding(1252))
+                Case Else
+                    trgt = New StreamWriter(pthfl, False, Encoding.Default)
+            End Select
+            'Получение длинны исходного файла
+            infl = New FileInfo(lngpth)
+            strlng = infl.Length
+            ' The byte length bounds the line count, since each line takes at least one byte. Past the
+            ' end, ReadLine returns Nothing, and those reads only raise tr.
+            For j = 1 To strlng
+                'чтение строки - элемента
+                st_1 = srcfl.ReadLine
+                'Определение разрыва строки
+                newstr = crlf(st0, st_1)
+                'Запись разрыва строки
+                If newstr Then
+                    trgt.Write(vbCrLf)
+                End If
+                Try
+                    ' On the first pass st0 is Nothing and EndsWith throws. The empty Catch means no
+                    ' joining space is written then.
+                    If Not (st0.EndsWith(" ")) And Not newstr And Not (Mid(st_1, 1, 1) = " ") Then
+                        trgt.Write(" ")
+                    End If
+                Catch
+                End Try
+                ' Consecutive empty lines are counted instead of written, and any written line resets
+                ' the count.
+                If (st_1 = Nothing) And (st0 = Nothing) Then
+                    tr = tr + 1
+                Else
+                    'Запись строки в файл с обработкой исключений
+                    Try
+                        trgt.Write(st_1)
+                    Catch e
+                        MsgBox("Запись в файл не удалась. Возможно обноружена сурогатная пара. Попробуйте изменить кодировку.", MsgBoxStyle.Critical, "Ошибка")
+                        ' Setting j to the bound ends the loop after this pass.
+                        j = strlng
+                    End Try
+                    tr = 0
+                End If
+                st0 = st_1
+                'Проверка чувствительности определения конца файла
+                If tr > 16 + (TrackBarLim.Value * (strlng - 16)) / 50 Then
+                    j = strlng
+                End If
+            Next 'j
+        Finally
+            'Закрытие исходного и результирующего файлов
+            Try
+                ' Close flushes buffered output, so an encoding failure can surface here.
+                srcfl?.Close()
+                trgt?.Close()
+            Catch e
+                MsgBox("Неудалось закрыть поток. Возможно обноружена сурогатная пара. Попробуйте изменить кодировку.", MsgBoxStyle.Critical, "Ошибка")
+            End Try
         End Try
     End Sub 'agnt
 

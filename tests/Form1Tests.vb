@@ -101,6 +101,8 @@ Public Class Form1Tests
         Assert.DoesNotContain("tail", NormalizeText(form, text))
         form.TrackBarLim.Value = 50
         Assert.Contains("tail", NormalizeText(form, text))
+        Dim longLine As New String("a"c, 40000)
+        Assert.Contains(longLine, NormalizeText(form, longLine))
     End Sub
 
 End Class
