@@ -36,7 +36,7 @@ Public Class Form1
         Dim dirpath As String = Path.GetDirectoryName(pthfl)
         trgfl = Path.GetFileNameWithoutExtension(pthfl)
         lngpth = dirpath & "\" & trgfl & "_original.txt"
-        Dim st_1, st0 As String
+        Dim line, prevLine As String
         Dim srcfl As StreamReader
         Dim trgt As StreamWriter
         'Переименование файла
@@ -92,29 +92,29 @@ Public Class Form1
             ' end, ReadLine returns Nothing, and those reads only raise tr.
             For j = 1 To strlng
                 'чтение строки - элемента
-                st_1 = srcfl.ReadLine
+                line = srcfl.ReadLine
                 'Определение разрыва строки
-                newstr = crlf(st0, st_1)
+                newstr = crlf(prevLine, line)
                 'Запись разрыва строки
                 If newstr Then
                     trgt.Write(vbCrLf)
                 End If
                 Try
-                    ' On the first pass st0 is Nothing and EndsWith throws. The empty Catch means no
-                    ' joining space is written then.
-                    If Not (st0.EndsWith(" ")) And Not newstr And Not (Mid(st_1, 1, 1) = " ") Then
+                    ' On the first pass prevLine is Nothing and EndsWith throws. The empty Catch means
+                    ' no joining space is written then.
+                    If Not (prevLine.EndsWith(" ")) And Not newstr And Not (Mid(line, 1, 1) = " ") Then
                         trgt.Write(" ")
                     End If
                 Catch
                 End Try
                 ' Consecutive empty lines are counted instead of written, and any written line resets
                 ' the count.
-                If (st_1 = Nothing) And (st0 = Nothing) Then
+                If (line = Nothing) And (prevLine = Nothing) Then
                     tr = tr + 1
                 Else
                     'Запись строки в файл с обработкой исключений
                     Try
-                        trgt.Write(st_1)
+                        trgt.Write(line)
                     Catch e
                         MsgBox("Запись в файл не удалась. Возможно обноружена сурогатная пара. Попробуйте изменить кодировку.", MsgBoxStyle.Critical, "Ошибка")
                         ' Setting j to the bound ends the loop after this pass.
@@ -122,7 +122,7 @@ Public Class Form1
                     End Try
                     tr = 0
                 End If
-                st0 = st_1
+                prevLine = line
                 'Проверка чувствительности определения конца файла
                 If tr > 16 + (TrackBarLim.Value * (strlng - 16)) / 50 Then
                     j = strlng
@@ -140,25 +140,25 @@ Public Class Form1
         End Try
     End Sub 'agnt
 
-    Function crlf(ByVal smb_1, ByVal smb0)
+    Function crlf(ByVal prevLine, ByVal line)
         crlf = False
-        ' crlf gets the previous line as smb_1 and the current line as smb0. A break goes in when
-        ' the current line is empty or either line is shorter than the column width.
-        If smb0 = "" Or Len(smb_1) < NUDColumn.Value Or Len(smb0) < NUDColumn.Value Then
+        ' A break goes in when the current line is empty or either line is shorter than the column
+        ' width.
+        If line = "" Or Len(prevLine) < NUDColumn.Value Or Len(line) < NUDColumn.Value Then
             crlf = True
         End If
         If CheckBoxNumCol.Checked Then
             ' A line starting with a digit 1 through 9, on either side, forces a break.
-            If Mid$(smb0, 1, 1) = "1" Or Mid$(smb0, 1, 1) = "2" Or Mid$(smb0, 1, 1) = "3" Or Mid$(smb0, 1, 1) = "4" Or Mid$(smb0, 1, 1) = "5" Or Mid$(smb0, 1, 1) = "6" Or Mid$(smb0, 1, 1) = "7" Or Mid$(smb0, 1, 1) = "8" Or Mid$(smb0, 1, 1) = "9" Or Mid$(smb_1, 1, 1) = "1" Or Mid$(smb_1, 1, 1) = "2" Or Mid$(smb_1, 1, 1) = "3" Or Mid$(smb_1, 1, 1) = "4" Or Mid$(smb_1, 1, 1) = "5" Or Mid$(smb_1, 1, 1) = "6" Or Mid$(smb_1, 1, 1) = "7" Or Mid$(smb_1, 1, 1) = "8" Or Mid$(smb_1, 1, 1) = "9" Then
+            If Mid$(line, 1, 1) = "1" Or Mid$(line, 1, 1) = "2" Or Mid$(line, 1, 1) = "3" Or Mid$(line, 1, 1) = "4" Or Mid$(line, 1, 1) = "5" Or Mid$(line, 1, 1) = "6" Or Mid$(line, 1, 1) = "7" Or Mid$(line, 1, 1) = "8" Or Mid$(line, 1, 1) = "9" Or Mid$(prevLine, 1, 1) = "1" Or Mid$(prevLine, 1, 1) = "2" Or Mid$(prevLine, 1, 1) = "3" Or Mid$(prevLine, 1, 1) = "4" Or Mid$(prevLine, 1, 1) = "5" Or Mid$(prevLine, 1, 1) = "6" Or Mid$(prevLine, 1, 1) = "7" Or Mid$(prevLine, 1, 1) = "8" Or Mid$(prevLine, 1, 1) = "9" Then
                 crlf = True
             End If
         End If
         ' An indented current line starts a new paragraph.
-        If CheckBoxAbz.Checked And Mid$(smb0, 1, 1) = " " Then
+        If CheckBoxAbz.Checked And Mid$(line, 1, 1) = " " Then
             crlf = True
         End If
         ' Two empty lines in a row give no break, so a run of blank lines adds no CRLFs.
-        If smb0 = Nothing And smb_1 = Nothing Then
+        If line = Nothing And prevLine = Nothing Then
             crlf = False
         End If
     End Function 'crlf
