@@ -30,12 +30,12 @@ Public Class Form1
         Dim j As Long
         Dim newstr As Boolean
         Dim infl As System.IO.FileInfo
-        Dim strlng As Long
-        Dim lngpth, trgfl As String
-        Dim tr As Long
+        Dim fileLength As Long
+        Dim originalPath, baseName As String
+        Dim blankCount As Long
         Dim dirpath As String = Path.GetDirectoryName(pthfl)
-        trgfl = Path.GetFileNameWithoutExtension(pthfl)
-        lngpth = dirpath & "\" & trgfl & "_original.txt"
+        baseName = Path.GetFileNameWithoutExtension(pthfl)
+        originalPath = dirpath & "\" & baseName & "_original.txt"
         Dim line, prevLine As String
         Dim srcfl As StreamReader
         Dim trgt As StreamWriter
@@ -44,34 +44,34 @@ Public Class Form1
             ' The source is renamed first so the result can take its path. If a backup already
             ' exists, Move throws, and the source replaces the old backup; the old backup stays if
             ' the source cannot be moved.
-            System.IO.File.Move(pthfl, lngpth)
+            System.IO.File.Move(pthfl, originalPath)
         Catch ex As Exception
-            System.IO.File.Replace(pthfl, lngpth, Nothing)
+            System.IO.File.Replace(pthfl, originalPath, Nothing)
         End Try
         Dim e As Exception
         Try
             'Открытие потока на чтение с кодировкой исходного файла
             Select Case ComboBoxCod.Text
                 Case "ASCII"
-                    srcfl = New StreamReader(lngpth, Encoding.ASCII)
+                    srcfl = New StreamReader(originalPath, Encoding.ASCII)
                 Case "BigEndianUnicode"
-                    srcfl = New StreamReader(lngpth, Encoding.BigEndianUnicode)
+                    srcfl = New StreamReader(originalPath, Encoding.BigEndianUnicode)
                 Case "Default"
-                    srcfl = New StreamReader(lngpth, Encoding.Default)
+                    srcfl = New StreamReader(originalPath, Encoding.Default)
                 Case "Unicode"
-                    srcfl = New StreamReader(lngpth, Encoding.Unicode)
+                    srcfl = New StreamReader(originalPath, Encoding.Unicode)
                 Case "UTF7"
-                    srcfl = New StreamReader(lngpth, Encoding.UTF7)
+                    srcfl = New StreamReader(originalPath, Encoding.UTF7)
                 Case "UTF8"
-                    srcfl = New StreamReader(lngpth, Encoding.UTF8)
+                    srcfl = New StreamReader(originalPath, Encoding.UTF8)
                 Case "DOS"
-                    srcfl = New StreamReader(lngpth, Encoding.GetEncoding(866))
+                    srcfl = New StreamReader(originalPath, Encoding.GetEncoding(866))
                 Case "Win-1251"
-                    srcfl = New StreamReader(lngpth, Encoding.GetEncoding(1251))
+                    srcfl = New StreamReader(originalPath, Encoding.GetEncoding(1251))
                 Case "Win-1252"
-                    srcfl = New StreamReader(lngpth, Encoding.GetEncoding(1252))
+                    srcfl = New StreamReader(originalPath, Encoding.GetEncoding(1252))
                 Case Else
-                    srcfl = New StreamReader(lngpth, Encoding.Default)
+                    srcfl = New StreamReader(originalPath, Encoding.Default)
                     MsgBox("input def")
             End Select
             'Открытие потока на запись с кодировкой результирующего файла
@@ -86,11 +86,11 @@ Public Class Form1
                     trgt = New StreamWriter(pthfl, False, Encoding.Default)
             End Select
             'Получение длинны исходного файла
-            infl = New FileInfo(lngpth)
-            strlng = infl.Length
+            infl = New FileInfo(originalPath)
+            fileLength = infl.Length
             ' The byte length bounds the line count, since each line takes at least one byte. Past the
-            ' end, ReadLine returns Nothing, and those reads only raise tr.
-            For j = 1 To strlng
+            ' end, ReadLine returns Nothing, and those reads only raise blankCount.
+            For j = 1 To fileLength
                 'чтение строки - элемента
                 line = srcfl.ReadLine
                 'Определение разрыва строки
@@ -110,7 +110,7 @@ Public Class Form1
                 ' Consecutive empty lines are counted instead of written, and any written line resets
                 ' the count.
                 If (line = Nothing) And (prevLine = Nothing) Then
-                    tr = tr + 1
+                    blankCount = blankCount + 1
                 Else
                     'Запись строки в файл с обработкой исключений
                     Try
@@ -118,14 +118,14 @@ Public Class Form1
                     Catch e
                         MsgBox("Запись в файл не удалась. Возможно обноружена сурогатная пара. Попробуйте изменить кодировку.", MsgBoxStyle.Critical, "Ошибка")
                         ' Setting j to the bound ends the loop after this pass.
-                        j = strlng
+                        j = fileLength
                     End Try
-                    tr = 0
+                    blankCount = 0
                 End If
                 prevLine = line
                 'Проверка чувствительности определения конца файла
-                If tr > 16 + (TrackBarLim.Value * (strlng - 16)) / 50 Then
-                    j = strlng
+                If blankCount > 16 + (TrackBarLim.Value * (fileLength - 16)) / 50 Then
+                    j = fileLength
                 End If
             Next 'j
         Finally
