@@ -18,10 +18,8 @@ Public Class Form1
         Dim OpenFileDialog As New OpenFileDialog
         OpenFileDialog.Filter = "Текстовые файлы (*.txt)|*.txt"
         OpenFileDialog.FilterIndex = 1
-        Dim pthfl As String
         If OpenFileDialog.ShowDialog = DialogResult.OK Then
-            pthfl = OpenFileDialog.FileName
-            Call agnt(pthfl)
+            Call agnt(OpenFileDialog.FileName)
             MsgBox("Готово!")
         End If
     End Sub 'gnrl
@@ -29,7 +27,6 @@ Public Class Form1
     Sub agnt(ByVal pthfl As String)
         Dim j As Long
         Dim newstr As Boolean
-        Dim infl As System.IO.FileInfo
         Dim fileLength As Long
         Dim originalPath, baseName As String
         Dim blankCount As Long
@@ -86,8 +83,7 @@ Public Class Form1
                     trgt = New StreamWriter(pthfl, False, Encoding.Default)
             End Select
             'Получение длинны исходного файла
-            infl = New FileInfo(originalPath)
-            fileLength = infl.Length
+            fileLength = New FileInfo(originalPath).Length
             ' The byte length bounds the line count, since each line takes at least one byte. Past the
             ' end, ReadLine returns Nothing, and those reads only raise blankCount.
             For j = 1 To fileLength
