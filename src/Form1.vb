@@ -120,7 +120,7 @@ Public Class Form1
                 End If
                 prevLine = line
                 'Проверка чувствительности определения конца файла
-                If blankCount > 16 + (TrackBarLim.Value * (fileLength - 16)) / 50 Then
+                If blankCount > 16 + (TrackBarLim.Value * (fileLength - 16)) / TrackBarLim.Maximum Then
                     j = fileLength
                 End If
             Next 'j
